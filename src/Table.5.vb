@@ -339,7 +339,7 @@ Partial Public Class Table
                         If SetItUp.FourthCard = i Then Return SetItUp.PlayingFourth
                     Next
                 End If
-            Case SetItUp.Suits.Diamond
+            Case SetItUp.Suits.Diamonds
                 If SetItUp.FirstCard = 26 Then Return SetItUp.PlayingFirst
                 If SetItUp.SecondCard = 26 Then Return SetItUp.PlayingSecond
                 If SetItUp.ThirdCard = 26 Then Return SetItUp.PlayingThird

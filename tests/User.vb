@@ -1,0 +1,149 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Test helper: the person at the table. On a timer it answers the dialogs the program opens,
+''' bids and plays South's cards when the program waits for them and presses Carry On, and it
+''' ends the run with Done once StopWhen holds.
+''' </summary>
+Friend Class User
+    Public Class Done
+        Inherits Exception
+    End Class
+
+    ' Buttons to press in the next dialogs, in order; with none left it presses No, else OK.
+    Public ReadOnly Answers As New Queue(Of String)
+    ' What the next InputBox is given.
+    Public Typed As String
+    ' Caption and text of each dialog answered, in order.
+    Public ReadOnly Seen As New List(Of String)
+    ' South's bid when asked: True shows a black card (high), False a red one (low).
+    Public BidHigh As Boolean
+    ' When set, picks South's card; else the lowest card of the led suit, or the first card held.
+    Public Choose As Func(Of Integer)
+    Public PlayCards As Boolean = True
+    Public CarryOn As Boolean = True
+    Public StopWhen As Func(Of Boolean) = Function() False
+    Public Table As Table
+
+    ''' <summary>
+    ''' Runs the test's body on a thread of its own, as the program runs its window.
+    ''' </summary>
+    Public Shared Sub OnUiThread(ByVal Body As Action)
+        Dim Failure As ExceptionDispatchInfo = Nothing
+        Dim Ui As New Thread(
+            Sub()
+                Dim Rethrow As ThreadExceptionEventHandler = Sub(s, e) ExceptionDispatchInfo.Capture(e.Exception).Throw()
+                AddHandler Application.ThreadException, Rethrow
+                Try
+                    Body()
+                Catch ex As Exception
+                    Failure = ExceptionDispatchInfo.Capture(ex)
+                Finally
+                    RemoveHandler Application.ThreadException, Rethrow
+                End Try
+            End Sub)
+        Ui.SetApartmentState(ApartmentState.STA)
+        Ui.Start()
+        Ui.Join()
+        If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program's window the way the start does, answering the welcome screen.
+    ''' </summary>
+    Public Shared Function AtTheTable() As User
+        GameStarted = False
+        PlayersTurn = False
+        PlayerIsBidding = False
+        Dim Player As New User With {.Table = New Table()}
+        Player.Does(Sub() Player.Table.Show())
+        Return Player
+    End Function
+
+    ''' <summary>
+    ''' Does what the user does and goes on answering until it returns or StopWhen holds.
+    ''' </summary>
+    Public Sub Does(ByVal Action As Action)
+        Dim Clock As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler Clock.Tick, AddressOf Tick
+        Clock.Start()
+        Try
+            Action()
+        Catch ex As Done
+        Finally
+            Clock.Dispose()
+        End Try
+    End Sub
+
+    Public Shared Sub Click(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+    End Sub
+
+    Public Function Dialogs() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+    End Function
+
+    ''' <summary>
+    ''' One step of the user's. A step that lasts, such as a click that plays on, runs while a
+    ''' timer of its own keeps answering.
+    ''' </summary>
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Move As Action = NextStep()
+        If Move Is Nothing Then Exit Sub
+        Dim Clock As Windows.Forms.Timer = sender
+        Clock.Stop()
+        Dim Inner As New Windows.Forms.Timer With {.Interval = Clock.Interval}
+        AddHandler Inner.Tick, AddressOf Tick
+        Inner.Start()
+        Try
+            Move()
+        Finally
+            Inner.Dispose()
+            Clock.Start()
+        End Try
+    End Sub
+
+    Private Function NextStep() As Action
+        Dim Open As List(Of Form) = Dialogs()
+        If Open.Count > 0 Then
+            Dim Dialog As Form = Open.Last()
+            Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button)().ToList()
+            If Buttons.Count = 0 Then Return Nothing
+            Dim Message As FieldInfo = Dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Seen.Add(Dialog.Text & ": " & If(Message Is Nothing, String.Join(" ", Dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text)), Message.GetValue(Dialog)))
+            For Each Box In Dialog.Controls.OfType(Of TextBox)().Where(Function(t) Not t.ReadOnly)
+                Box.Text = Typed
+            Next
+            Dim Wanted As String = If(Answers.Count > 0, Answers.Dequeue(), If(Buttons.Any(Function(b) b.Text = "No"), "No", "OK"))
+            Dim Pressed As Button = If(Buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Wanted), Buttons.First())
+            Return Sub() Pressed.PerformClick()
+        End If
+        If StopWhen() Then Throw New Done()
+        If PlayCards AndAlso PlayerIsBidding Then
+            Dim Bid As Integer = Enumerable.Range(1, 52).First(Function(i) Cards(i).Position = Players.South AndAlso
+                ((Cards(i).TheSuit = Suits.Clubs Or Cards(i).TheSuit = Suits.Spades) = BidHigh))
+            Return Sub() Click(TheCards(Bid))
+        End If
+        If PlayCards AndAlso PlayersTurn AndAlso Table.LblInfo.Text.Contains("wish to play") Then
+            Dim Chosen As Integer = If(Choose IsNot Nothing, Choose(), LegalCard())
+            Return Sub() Click(TheCards(Chosen))
+        End If
+        If CarryOn AndAlso Table.CmdNextTrick.Visible Then Return Sub() Table.CmdNextTrick.PerformClick()
+        Return Nothing
+    End Function
+
+    Public Shared Function Hand(ByVal Seat As Players) As List(Of Integer)
+        Return Enumerable.Range(1, 52).Where(Function(i) Cards(i).Position = Seat).ToList()
+    End Function
+
+    Public Shared Function LegalCard() As Integer
+        Dim Held As List(Of Integer) = Hand(Players.South)
+        If PlayerLeading <> Players.South Then
+            Dim Following = Held.Where(Function(i) Cards(i).TheSuit = Cards(FirstCard).TheSuit)
+            If Following.Any() Then Return Following.First()
+        End If
+        Return Held.First()
+    End Function
+End Class
