@@ -114,18 +114,25 @@ Module SetItUp
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Plays a sound unless No Sound has turned the sounds off.
+    ''' </summary>
+    Private Sub PlayIt(ByVal Sound As IO.Stream)
+        If My.Settings.Sound = True Then
+            Dim Player As New Media.SoundPlayer(Sound)
+            Player.Play()
+        End If
+    End Sub
+
     Public Sub PlayShuffle()
-        Dim Sound As New Media.SoundPlayer(My.Resources.Shuffle)
-        Sound.Play()
+        PlayIt(My.Resources.Shuffle)
     End Sub
 
     Public Sub CardSndSlow()
-        Dim Sound As New Media.SoundPlayer(My.Resources.CardSlow)
-        Sound.Play()
+        PlayIt(My.Resources.CardSlow)
     End Sub
 
     Public Sub PlayCardDown()
-        Dim Sound As New Media.SoundPlayer(My.Resources.CardDown)
-        Sound.Play()
+        PlayIt(My.Resources.CardDown)
     End Sub
 End Module

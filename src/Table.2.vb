@@ -82,6 +82,41 @@ Partial Public Class Table
         LblEName.Text = My.Settings.EastName
     End Sub
 
+    ' Menu Speed options: the pause between moves in milliseconds, smaller is faster
+    Private Sub FastToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        FastToolStripMenuItem.Click
+        My.Settings.Speed = 100
+        My.Settings.Save()
+        DelayMS = My.Settings.Speed
+    End Sub
+
+    Private Sub MediumToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        MediumToolStripMenuItem.Click
+        My.Settings.Speed = 300
+        My.Settings.Save()
+        DelayMS = My.Settings.Speed
+    End Sub
+
+    Private Sub SlowToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        SlowToolStripMenuItem.Click
+        My.Settings.Speed = 800
+        My.Settings.Save()
+        DelayMS = My.Settings.Speed
+    End Sub
+
+    ' Menu Sound options: the card sounds obey the saved setting
+    Private Sub NoSoundToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        NoSoundToolStripMenuItem.Click
+        My.Settings.Sound = False
+        My.Settings.Save()
+    End Sub
+
+    Private Sub FullSoundToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        FullSoundToolStripMenuItem.Click
+        My.Settings.Sound = True
+        My.Settings.Save()
+    End Sub
+
     Private Sub AboutToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         AboutToolStripMenuItem1.Click
         ' Setting Visible shows the box without blocking the table.

@@ -54,6 +54,7 @@ Friend Class User
     ''' Starts the program's window the way the start does, answering the welcome screen.
     ''' </summary>
     Public Shared Function AtTheTable() As User
+        My.Settings.Sound = False
         GameStarted = False
         PlayersTurn = False
         PlayerIsBidding = False

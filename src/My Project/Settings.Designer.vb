@@ -102,6 +102,18 @@ Namespace My
                 Me("Speed") = value
             End Set
         End Property
+
+        ''' <summary>False after No Sound, True after Full Sound.</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
+        Public Property Sound() As Boolean
+            Get
+                Return CType(Me("Sound"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("Sound") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleName()> _
