@@ -14,6 +14,15 @@ Namespace My
             End Get
         End Property
 
+        ' Mono writes only the settings set in this run with their values and the others empty,
+        ' which a later run reads as blank names. Setting each to itself writes them all; Registered
+        ' is left alone.
+        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each Setting As Global.System.Configuration.SettingsProperty In Me.Properties
+                If Setting.Name <> "Registered" Then Me(Setting.Name) = Me(Setting.Name)
+            Next
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("Player")> _
         Public Property PlayerName() As String
