@@ -174,7 +174,8 @@ Partial Public Class Table
                 Exit Sub
             End If
         End If
-        ' Restart the game
+        ' Restart the game from nil points
+        GameStarted = False
         PlayTheGame()
     End Sub
 

@@ -255,8 +255,8 @@ Partial Public Class Table
         SecondCard = 0
 
         PlayersTurn = False
-        ' GameStarted is still False only before the first deal, so points are zeroed once and
-        ' then carry across rounds.
+        ' GameStarted is False only before the first deal of a game, so points are zeroed then and
+        ' carry across its rounds.
         If GameStarted = False Then
             'make sure tricks set back to 0 and will end the game
 

@@ -21,7 +21,7 @@ Partial Public Class Table
                         "Playing High",
                         MessageBoxButtons.OK,
                         MessageBoxIcon.Information)
-        TeamGranded(Players.South) = True
+        TeamGranded(2) = True
 
         DealerEast.Text = "Granded"
         DealerWest.Text = "Granded"
@@ -60,8 +60,8 @@ Partial Public Class Table
     End Sub
 
     ''' <summary>
-    ''' East bids high, and North, to East's right, leads trick 1. TeamGranded is set at the South
-    ''' index here, as in the West version.
+    ''' East bids high, and North, to East's right, leads trick 1. TeamGranded is set for the
+    ''' East/West team, index 2, as in the West version.
     ''' </summary>
     Public Sub PlayingHighAnnounceEast()
         Dim CardIndex As Int16 = 0
@@ -76,7 +76,7 @@ Partial Public Class Table
                         "Playing High",
                         MessageBoxButtons.OK,
                         MessageBoxIcon.Information)
-        TeamGranded(Players.South) = True
+        TeamGranded(2) = True
 
         DealerEast.Text = "Granded"
         DealerWest.Text = "Granded"

@@ -25,6 +25,8 @@ Friend Class User
     Public PlayCards As Boolean = True
     Public CarryOn As Boolean = True
     Public StopWhen As Func(Of Boolean) = Function() False
+    ' Run once when South is first asked to bid, before the bid, to lay out the hands.
+    Public Rig As Action
     Public Table As Table
 
     ''' <summary>
@@ -54,6 +56,7 @@ Friend Class User
     ''' Starts the program's window the way the start does, answering the welcome screen.
     ''' </summary>
     Public Shared Function AtTheTable() As User
+        ' The tests play without sound.
         My.Settings.Sound = False
         GameStarted = False
         PlayersTurn = False
@@ -122,7 +125,8 @@ Friend Class User
             Return Sub() Pressed.PerformClick()
         End If
         If StopWhen() Then Throw New Done()
-        If PlayCards AndAlso PlayerIsBidding Then
+        If PlayCards AndAlso PlayerIsBidding AndAlso Table.LblInfo.Text.Contains("turn to") Then
+            If Rig IsNot Nothing Then Rig() : Rig = Nothing
             Dim Bid As Integer = Enumerable.Range(1, 52).First(Function(i) Cards(i).Position = Players.South AndAlso
                 ((Cards(i).TheSuit = Suits.Clubs Or Cards(i).TheSuit = Suits.Spades) = BidHigh))
             Return Sub() Click(TheCards(Bid))
@@ -138,6 +142,24 @@ Friend Class User
     Public Shared Function Hand(ByVal Seat As Players) As List(Of Integer)
         Return Enumerable.Range(1, 52).Where(Function(i) Cards(i).Position = Seat).ToList()
     End Function
+
+    ''' <summary>
+    ''' Lays out the hands: Strong holds every queen, king and ace and the jack of clubs (167
+    ''' points, a high bid), or the cards that Holds picks; the other seats take the rest in turn.
+    ''' </summary>
+    Public Shared Sub DealOut(ByVal Strong As Players, Optional ByVal Holds As Func(Of Integer, Boolean) = Nothing)
+        If Holds Is Nothing Then Holds = Function(i) Cards(i).Value >= ValueForPlaying.Queen Or i = 10
+        Dim Others As Players() = {Players.South, Players.West, Players.North, Players.East}.Where(Function(p) p <> Strong).ToArray()
+        Dim Turn As Integer = 0
+        For i As Integer = 1 To 52
+            If Holds(i) Then
+                Cards(i).Position = Strong
+            Else
+                Cards(i).Position = Others(Turn Mod Others.Length)
+                Turn += 1
+            End If
+        Next
+    End Sub
 
     Public Shared Function LegalCard() As Integer
         Dim Held As List(Of Integer) = Hand(Players.South)
