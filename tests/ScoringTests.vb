@@ -3,16 +3,6 @@
 ''' </summary>
 Public Class ScoringTests
 
-    ''' <summary>
-    ''' East deals, so South bids first, low; the hands are laid so that Bidder bids high.
-    ''' </summary>
-    Private Shared Sub BidsHigh(ByVal Player As User, ByVal Bidder As Players)
-        Dealer = Players.North
-        Player.Rig = Sub() User.DealOut(Bidder)
-        Player.StopWhen = Function() PlayingHigh
-        Player.Does(Sub() Player.Table.NewGameToolStripMenuItem1.PerformClick())
-    End Sub
-
     <Theory>
     <InlineData(1)>
     <InlineData(3)>
@@ -20,7 +10,7 @@ Public Class ScoringTests
         User.OnUiThread(
             Sub()
                 Dim Player As User = User.AtTheTable()
-                BidsHigh(Player, Bidder)
+                Player.BidsFirst(Sub() User.DealOut(Bidder))
                 Assert.Equal({False, True}, {TeamGranded(1), TeamGranded(2)})
                 Assert.Equal("Granded", Player.Table.DealerWest.Text)
                 TeamTricks(1) = 5

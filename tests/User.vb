@@ -12,7 +12,8 @@ Friend Class User
         Inherits Exception
     End Class
 
-    ' Buttons to press in the next dialogs, in order; with none left it presses No, else OK.
+    ' Buttons to press in the next dialogs, in order; with none left it presses No where it can,
+    ' else OK.
     Public ReadOnly Answers As New Queue(Of String)
     ' What the next InputBox is given.
     Public Typed As String
@@ -20,8 +21,6 @@ Friend Class User
     Public ReadOnly Seen As New List(Of String)
     ' South's bid when asked: True shows a black card (high), False a red one (low).
     Public BidHigh As Boolean
-    ' When set, picks South's card; else the lowest card of the led suit, or the first card held.
-    Public Choose As Func(Of Integer)
     Public PlayCards As Boolean = True
     Public CarryOn As Boolean = True
     Public StopWhen As Func(Of Boolean) = Function() False
@@ -56,8 +55,9 @@ Friend Class User
     ''' Starts the program's window the way the start does, answering the welcome screen.
     ''' </summary>
     Public Shared Function AtTheTable() As User
-        ' The tests play without sound.
+        ' The tests play without sound and with the shortest pauses.
         My.Settings.Sound = False
+        My.Settings.Speed = 1
         GameStarted = False
         PlayersTurn = False
         PlayerIsBidding = False
@@ -82,12 +82,32 @@ Friend Class User
     End Sub
 
     Public Shared Sub Click(ByVal Target As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+        Invoke(GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance), Target, {EventArgs.Empty})
     End Sub
+
+    Private Shared Function Invoke(ByVal Method As MethodInfo, ByVal Target As Object, ByVal Args() As Object) As Object
+        Try
+            Return Method.Invoke(Target, Args)
+        Catch ex As TargetInvocationException
+            ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
 
     Public Function Dialogs() As List(Of Form)
         Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
     End Function
+
+    ''' <summary>
+    ''' New Game with East dealing, so South bids first, low, once Rig has laid out the hands;
+    ''' stops when a seat has bid high.
+    ''' </summary>
+    Public Sub BidsFirst(ByVal Rig As Action)
+        Dealer = Players.North
+        Me.Rig = Rig
+        StopWhen = Function() PlayingHigh
+        Does(Sub() Table.NewGameToolStripMenuItem1.PerformClick())
+    End Sub
 
     ''' <summary>
     ''' One step of the user's. A step that lasts, such as a click that plays on, runs while a
@@ -120,7 +140,9 @@ Friend Class User
             For Each Box In Dialog.Controls.OfType(Of TextBox)().Where(Function(t) Not t.ReadOnly)
                 Box.Text = Typed
             Next
-            Dim Wanted As String = If(Answers.Count > 0, Answers.Dequeue(), If(Buttons.Any(Function(b) b.Text = "No"), "No", "OK"))
+            ' No to leaving the game, Yes to another game: the program's End would end the tests too.
+            Dim Wanted As String = If(Answers.Count > 0, Answers.Dequeue(),
+                If(Seen.Last().Contains("another game"), "Yes", If(Buttons.Any(Function(b) b.Text = "No"), "No", "OK")))
             Dim Pressed As Button = If(Buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Wanted), Buttons.First())
             Return Sub() Pressed.PerformClick()
         End If
@@ -131,12 +153,30 @@ Friend Class User
                 ((Cards(i).TheSuit = Suits.Clubs Or Cards(i).TheSuit = Suits.Spades) = BidHigh))
             Return Sub() Click(TheCards(Bid))
         End If
-        If PlayCards AndAlso PlayersTurn AndAlso Table.LblInfo.Text.Contains("wish to play") Then
-            Dim Chosen As Integer = If(Choose IsNot Nothing, Choose(), LegalCard())
+        If PlayCards AndAlso AskedToPlay() Then
+            Dim Chosen As Integer = LegalCard()
             Return Sub() Click(TheCards(Chosen))
         End If
         If CarryOn AndAlso Table.CmdNextTrick.Visible Then Return Sub() Table.CmdNextTrick.PerformClick()
         Return Nothing
+    End Function
+
+    Public Function AskedToPlay() As Boolean
+        Return PlayersTurn AndAlso (Table.LblInfo.Text.Contains("wish to play") Or Table.LblInfo.Text.Contains("try again"))
+    End Function
+
+    ''' <summary>
+    ''' Calls one of Table's own routines, as the table calls it.
+    ''' </summary>
+    Public Function Calls(ByVal Name As String, ParamArray Args() As Object) As Object
+        Return Invoke(GetType(Table).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance), Table, Args)
+    End Function
+
+    ''' <summary>
+    ''' The index of a card: clubs 1-13, diamonds 14-26, hearts 27-39, spades 40-52.
+    ''' </summary>
+    Public Shared Function Index(ByVal Suit As Suits, ByVal Value As ValueForPlaying) As Integer
+        Return Suit * 13 + Value - 1
     End Function
 
     Public Shared Function Hand(ByVal Seat As Players) As List(Of Integer)
@@ -161,6 +201,9 @@ Friend Class User
         Next
     End Sub
 
+    ''' <summary>
+    ''' South's card: the first one held of the led suit, else the first one held.
+    ''' </summary>
     Public Shared Function LegalCard() As Integer
         Dim Held As List(Of Integer) = Hand(Players.South)
         If PlayerLeading <> Players.South Then
