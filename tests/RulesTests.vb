@@ -131,7 +131,7 @@ Public Class RulesTests
                 For Each Before As Players In {Players.East, Players.South, Players.West, Players.North}
                     Dealer = Before
                     GameStarted = False
-                    Player.Does(Sub() Player.Table.NewGameToolStripMenuItem1.PerformClick())
+                    Player.NewGame()
                     Dim After As Integer = (Before + 1) Mod 4
                     Assert.Equal(After, CInt(Dealer))
                     Assert.Equal({After}, Enumerable.Range(0, 4).Where(Function(Seat) Labels(Seat).Visible))

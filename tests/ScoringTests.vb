@@ -30,12 +30,12 @@ Public Class ScoringTests
                 Dim Player As User = User.AtTheTable()
                 Dealer = Players.North
                 Player.StopWhen = Function() Player.Table.LblInfo.Text.Contains("turn to bid")
-                Player.Does(Sub() Player.Table.NewGameToolStripMenuItem1.PerformClick())
+                Player.NewGame()
                 TeamPoints(1) = 5
                 TeamPoints(2) = 7
                 Dealer = Players.North
                 Player.Answers.Enqueue("Yes")
-                Player.Does(Sub() Player.Table.NewGameToolStripMenuItem1.PerformClick())
+                Player.NewGame()
                 Assert.Contains("middle of a game", Player.Seen.Last())
                 Assert.Equal({0, 0}, {TeamPoints(1), TeamPoints(2)})
                 Assert.Equal("Their Points: 0", Player.Table.LblWUnits.Text)

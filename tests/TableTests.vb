@@ -3,10 +3,6 @@
 ''' </summary>
 Public Class TableTests
 
-    Private Shared Sub NewGame(ByVal Player As User)
-        Player.Does(Sub() Player.Table.NewGameToolStripMenuItem1.PerformClick())
-    End Sub
-
     <Fact>
     Public Sub StartShowsTheTableBehindTheWelcomeScreen()
         User.OnUiThread(
@@ -33,12 +29,12 @@ Public Class TableTests
                 Dim Player As User = User.AtTheTable()
                 Dealer = Players.North
                 Player.StopWhen = Function() PlayerIsBidding
-                NewGame(Player)
+                Player.NewGame()
                 Assert.Equal(Players.East, Dealer)
                 Assert.True(Player.Table.DealerEast.Visible)
                 Dim Hands = {Players.South, Players.West, Players.North, Players.East}.Select(Function(Seat) User.Hand(Seat)).ToList()
                 Assert.All(Hands, Sub(Held) Assert.Equal(13, Held.Count))
-                NewGame(Player)
+                Player.NewGame()
                 Assert.Contains("middle of a game", Player.Seen.Last())
                 Assert.Equal(Hands(0), User.Hand(Players.South))
                 Player.Table.Dispose()
@@ -53,7 +49,7 @@ Public Class TableTests
                 Dealer = Players.North
                 Player.BidHigh = True
                 Player.StopWhen = Function() Player.AskedToPlay()
-                NewGame(Player)
+                Player.NewGame()
                 Assert.Contains("has bid to play High", Player.Seen.Last())
                 Assert.True(TeamGranded(1) And PlayingHigh)
                 Assert.Equal("Granded", Player.Table.DealerNorth.Text)
@@ -80,7 +76,7 @@ Public Class TableTests
             Sub()
                 Dim Player As User = AllBidLow()
                 Player.StopWhen = Function() Player.Table.CmdNextTrick.Visible
-                NewGame(Player)
+                Player.NewGame()
                 Assert.Contains("Everybody bid low", Player.Seen.Last())
                 Assert.Equal(Players.South, PlayingFirst)
                 Dim Played = {FirstCard, SecondCard, ThirdCard, FourthCard}
@@ -109,7 +105,7 @@ Public Class TableTests
                         Return Played IsNot Nothing AndAlso Not Player.Table.CmdNextTrick.Visible AndAlso
                             (User.Hand(Players.TheDeck).Count = 5 Or (FirstCard = -1 And Player.AskedToPlay()))
                     End Function
-                NewGame(Player)
+                Player.NewGame()
                 Assert.False(Player.Table.SouthPlayed.Visible)
                 Assert.Equal(Winner, PlayingFirst)
                 Dim Ours As Boolean = Winner = Players.South Or Winner = Players.North
@@ -130,7 +126,7 @@ Public Class TableTests
                         If NumTricksPlayed = 13 Then Tricks = {TeamTricks(1), TeamTricks(2)}
                         Return Player.Seen.Any(Function(s) s.Contains("Total"))
                     End Function
-                NewGame(Player)
+                Player.NewGame()
                 Assert.Equal(13, Tricks.Sum())
                 Assert.Equal({"Your Points: " & TeamPoints(1), "Their Points: " & TeamPoints(2)},
                              {Player.Table.LblSUnits.Text.Trim(), Player.Table.LblWUnits.Text.Trim()})

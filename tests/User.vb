@@ -106,6 +106,13 @@ Friend Class User
         Dealer = Players.North
         Me.Rig = Rig
         StopWhen = Function() PlayingHigh
+        NewGame()
+    End Sub
+
+    ''' <summary>
+    ''' Play > New Game (F2), answered and played on until StopWhen holds.
+    ''' </summary>
+    Public Sub NewGame()
         Does(Sub() Table.NewGameToolStripMenuItem1.PerformClick())
     End Sub
 
