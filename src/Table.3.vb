@@ -45,7 +45,6 @@ Partial Public Class Table
         Select Case Response
 
             Case Windows.Forms.DialogResult.Yes
-                Application.Exit()
                 End
 
             Case Windows.Forms.DialogResult.No
