@@ -187,7 +187,7 @@ Partial Public Class Table
         Select Case answer
             Case Windows.Forms.DialogResult.Yes
                 ' End stops the process at once after the forms are told to close.
-                Application.Exit()
+                Me.Close()
                 End
             Case Windows.Forms.DialogResult.No
                 Exit Sub

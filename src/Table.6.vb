@@ -59,9 +59,9 @@ Partial Public Class Table
                 GameStarted = False
                 PlayTheGame()
             Else
-                ' End stops the process at once. Application.Exit alone only asks the message loop
-                ' to close, and execution would carry on through the rest of this method.
-                Application.Exit()
+                ' Me.Close asks the closing question, whose Yes ends the process. End stops it here
+                ' too, so execution does not carry on through the rest of this method.
+                Me.Close()
                 End
             End If
         End If
@@ -76,7 +76,7 @@ Partial Public Class Table
                 PlayTheGame()
                 Exit Sub
             Else
-                Application.Exit()
+                Me.Close()
                 End
             End If
         End If
@@ -91,7 +91,7 @@ Partial Public Class Table
                 PlayTheGame()
                 Exit Sub
             Else
-                Application.Exit()
+                Me.Close()
                 End
             End If
         End If
