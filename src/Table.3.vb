@@ -118,6 +118,7 @@ Partial Public Class Table
         'dind who it is and if it's human let them play it
 
         If PlayerIsBidding = True Then 'see if bid
+            PlayersTurn = False 'the bid ends the players turn until the table asks for a card
 
             TheCards(aWhichCard).Top -= 40 'move it
 

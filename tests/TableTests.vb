@@ -59,6 +59,26 @@ Public Class TableTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub OnceSouthHasBidAClickOnSouthsCardsPlaysNothing()
+        User.OnUiThread(
+            Sub()
+                Dim Player As User = AllBidLow()
+                Dim Asked As Boolean
+                Player.StopWhen =
+                    Function()
+                        Asked = Asked Or PlayerIsBidding
+                        Return Asked And Not PlayerIsBidding
+                    End Function
+                Player.NewGame()
+                Dim Other As Integer = User.LegalCard()
+                User.Click(TheCards(Other))
+                Assert.Equal(13, User.Hand(Players.South).Count)
+                Assert.Equal("", Player.Table.StatusArea.Text)
+                Player.Table.Dispose()
+            End Sub)
+    End Sub
+
     ''' <summary>
     ''' Everybody bids low on hands of 104 points, so South, left of the dealer East, leads.
     ''' </summary>
