@@ -72,7 +72,7 @@ Partial Public Class Table
         SortDeck()
         StatusArea.Clear()
         Randomize()
-        Dealer = Rnd(3)
+        Dealer = Int(Rnd() * 4)
         'update speeds
         DelayMS = My.Settings.Speed
         LblInfo.Text = My.Settings.PlayerName & " welcome to Minnesota Whist. Press F2 for fast deal or use Menu for options."

@@ -19,6 +19,13 @@ Public Class TableTests
                 Assert.All(Enumerable.Range(1, 52), Sub(i) Assert.True(Cards(i).Position = Players.TheDeck And TheCards(i).Visible))
                 Assert.Contains("Ann welcome", Player.Table.LblInfo.Text)
                 Player.Table.Dispose()
+                Dim Dealers As New HashSet(Of Players)
+                For Start As Integer = 1 To 40
+                    Player = User.AtTheTable()
+                    Dealers.Add(Dealer)
+                    Player.Table.Dispose()
+                Next
+                Assert.Equal(4, Dealers.Count)
             End Sub)
     End Sub
 
