@@ -5,7 +5,7 @@ Partial Public Class Table
     Private Function FirstBeatsSecondLose() As Boolean
         'see if second card played would lose to the first
         If SetItUp.Cards(SetItUp.FirstCard).TheSuit = SetItUp.Cards(SetItUp.SecondCard).TheSuit Then
-            If SetItUp.Cards(SetItUp.FirstCard).Value < SetItUp.Cards(SetItUp.SecondCard).Value Then
+            If SetItUp.Cards(SetItUp.FirstCard).Value > SetItUp.Cards(SetItUp.SecondCard).Value Then
                 Return True
             Else : Return False
             End If
@@ -27,7 +27,7 @@ Partial Public Class Table
                 Return False
             End If
         Else
-            If SetItUp.Cards(SetItUp.SecondCard).TheSuit <> SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
+            If SetItUp.Cards(SetItUp.ThirdCard).TheSuit <> SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
                 Return True
             Else : Return False
             End If
@@ -43,7 +43,7 @@ Partial Public Class Table
                 Return False
             End If
         Else
-            If SetItUp.Cards(SetItUp.ThirdCard).TheSuit <> SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
+            If SetItUp.Cards(SetItUp.ThirdCard).TheSuit = SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
                 Return True
             Else : Return False
             End If
@@ -52,14 +52,14 @@ Partial Public Class Table
 
     Private Function SecondBeatsThirdLose() As Boolean
         'see if second card played would lose to the third
-        If SetItUp.Cards(SetItUp.FirstCard).TheSuit = SetItUp.Cards(SetItUp.SecondCard).TheSuit Then
+        If SetItUp.Cards(SetItUp.SecondCard).TheSuit = SetItUp.Cards(SetItUp.ThirdCard).TheSuit Then
             If SetItUp.Cards(SetItUp.SecondCard).Value < SetItUp.Cards(SetItUp.ThirdCard).Value Then
                 Return True
             Else
                 Return False
             End If
         Else
-            If SetItUp.Cards(SetItUp.ThirdCard).TheSuit <> SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
+            If SetItUp.Cards(SetItUp.ThirdCard).TheSuit = SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
                 Return True
             Else : Return False
             End If
@@ -268,7 +268,7 @@ Partial Public Class Table
                 PlayEm(Who, 4)
                 Exit Sub
             Else
-                ' The third card was played off suit and cannot win, so only the first two cards
+                ' When the third card was played off suit it cannot win, so only the first two cards
                 ' are compared.
                 If SetItUp.Cards(SetItUp.FirstCard).TheSuit = SetItUp.Cards(SetItUp.SecondCard).TheSuit And SetItUp.Cards(SetItUp.ThirdCard).TheSuit <> SetItUp.Cards(SetItUp.FirstCard).TheSuit Then
                     'first 2 cards are same suit and third is differetn
@@ -283,6 +283,18 @@ Partial Public Class Table
                     If SetItUp.Cards(SetItUp.SecondCard).Value > SetItUp.Cards(SetItUp.FirstCard).Value Then
                         'second card wins so play lowest in suit
                         SetItUp.FourthCard = GetLowestCardSuit(Who, SetItUp.Cards(SetItUp.FirstCard).TheSuit)
+                        PlayEm(Who, 4)
+                        Exit Sub
+                    End If
+                Else
+                    ' The partner's second card was played off suit, so an opponent's card wins:
+                    ' beat the third card if it followed suit higher than the first, else the first.
+                    If SetItUp.Cards(SetItUp.ThirdCard).TheSuit = SetItUp.Cards(SetItUp.FirstCard).TheSuit And SetItUp.Cards(SetItUp.ThirdCard).Value > SetItUp.Cards(SetItUp.FirstCard).Value Then
+                        SetItUp.FourthCard = GetCardBeatPrevious(Who, SetItUp.ThirdCard, SetItUp.Cards(SetItUp.FirstCard).TheSuit)
+                    Else
+                        SetItUp.FourthCard = GetCardBeatPrevious(Who, SetItUp.FirstCard, SetItUp.Cards(SetItUp.FirstCard).TheSuit)
+                    End If
+                    If SetItUp.FourthCard > 0 Then
                         PlayEm(Who, 4)
                         Exit Sub
                     End If

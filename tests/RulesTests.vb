@@ -176,6 +176,16 @@ Public Class RulesTests
                 Holds(Players.West, User.Index(Suits.Diamonds, ValueForPlaying.Two), User.Index(Suits.Diamonds, ValueForPlaying.King), User.Index(Suits.Diamonds, ValueForPlaying.Ace))
                 Player.Calls("PlayCardWin", Players.West, CByte(4))
                 Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
+                ' Fourth, over an opponent's highest card when the partner played off suit.
+                Holds(Players.West, User.Index(Suits.Diamonds, ValueForPlaying.King))
+                SecondCard = User.Index(Suits.Clubs, ValueForPlaying.Six)
+                Player.Calls("PlayCardWin", Players.West, CByte(4))
+                Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
+                Holds(Players.West, User.Index(Suits.Diamonds, ValueForPlaying.King))
+                FirstCard = User.Index(Suits.Diamonds, ValueForPlaying.Queen)
+                ThirdCard = User.Index(Suits.Spades, ValueForPlaying.Three)
+                Player.Calls("PlayCardWin", Players.West, CByte(4))
+                Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
                 Player.Table.Dispose()
             End Sub)
     End Sub
@@ -216,6 +226,23 @@ Public Class RulesTests
                 Holds(Players.West, User.Index(Suits.Hearts, ValueForPlaying.Four), User.Index(Suits.Hearts, ValueForPlaying.Eight), User.Index(Suits.Hearts, ValueForPlaying.Queen))
                 Player.Calls("PlayCardLose", Players.West, CByte(4))
                 Assert.Equal(User.Index(Suits.Hearts, ValueForPlaying.Eight), FourthCard)
+                Player.Table.Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OnlyACardOfTheLedSuitBeatsAnother()
+        User.OnUiThread(
+            Sub()
+                Dim Player As User = User.AtTheTable()
+                FirstCard = User.Index(Suits.Hearts, ValueForPlaying.Five)
+                SecondCard = User.Index(Suits.Hearts, ValueForPlaying.Nine)
+                ThirdCard = User.Index(Suits.Clubs, ValueForPlaying.King)
+                Dim Loses = Function() {"FirstBeatsSecondLose", "ThirdBeatsSecondLose", "FirstBeatsThirdLose", "SecondBeatsThirdLose"}.Select(Function(Name) CBool(Player.Calls(Name)))
+                Assert.Equal({False, True, False, False}, Loses())
+                SecondCard = User.Index(Suits.Spades, ValueForPlaying.Ace)
+                ThirdCard = User.Index(Suits.Hearts, ValueForPlaying.Jack)
+                Assert.Equal({True, False, True, True}, Loses())
                 Player.Table.Dispose()
             End Sub)
     End Sub
