@@ -58,6 +58,7 @@ Partial Public Class Table
             If Result = vbYes Then
                 GameStarted = False
                 PlayTheGame()
+                Exit Sub
             Else
                 ' Me.Close asks the closing question, whose Yes ends the process. End stops it here
                 ' too, so execution does not carry on through the rest of this method.
