@@ -13,6 +13,7 @@ Partial Public Class Table
         Dim lgBackground As New LinearGradientBrush(New Point(0, 0),
             New Point(Width, 150), Color.BurlyWood, Color.Tan)
         g.FillRectangle(lgBackground, ClientRectangle)
+        lgBackground.Dispose()
         ' Draw the box in the centre of the table
         e.Graphics.FillRectangle(Brushes.Green, 170, 150, 248, 248)
         ' Brush names are color names: Red, Green, Blue, etc.
@@ -46,8 +47,9 @@ Partial Public Class Table
     Private Sub EnterYourNameToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         EnterYourNameToolStripMenuItem.Click
         Dim Message As String = "Please enter your name."   ' Set prompt.
-        ' InputBox returns an empty string on Cancel, and that empty string is saved as the name.
+        ' InputBox returns an empty string on Cancel, which leaves the saved name as it is.
         Dim Name As String = InputBox(Message)
+        If Name = "" Then Exit Sub
         My.Settings.PlayerName = Name
         ' Saving keeps the name for later runs.
         My.Settings.Save()
@@ -58,6 +60,7 @@ Partial Public Class Table
         EnterWestNameToolStripMenuItem.Click
         Dim Message As String = "Please enter West's name."   ' Set prompt.
         Dim Name As String = InputBox(Message)
+        If Name = "" Then Exit Sub
         My.Settings.WestName = Name
         My.Settings.Save()
         lblWname.Text = My.Settings.WestName
@@ -67,6 +70,7 @@ Partial Public Class Table
         Handles EnterNorthNameToolStripMenuItem.Click
         Dim Name As String, Message As String = "Please enter partner's name."
         Name = InputBox(Message)
+        If Name = "" Then Exit Sub
         My.Settings.PartnerName = Name
         My.Settings.Save()
         LbNName.Text = My.Settings.PartnerName
@@ -76,6 +80,7 @@ Partial Public Class Table
         EnterSouthNameToolStripMenuItem.Click
         Dim Name As String, Message As String = "Please enter East's name."
         Name = InputBox(Message)
+        If Name = "" Then Exit Sub
         My.Settings.EastName = Name
         My.Settings.Save()
         ' This menu item stores and shows East's name.
