@@ -343,8 +343,8 @@ Partial Public Class Table
         Do Until TempHold = True 'Until card acquired
             ' The result of this call is discarded; the index comes from Rnd below.
             RandomNumber(52, 1)
-            'checck for zero problem
-            Temp = Rnd() * 52
+            'checck for zero problem: 0 to 52 alike, and zero tries again
+            Temp = Int(Rnd() * 53)
 
             If Temp = 0 Then 'if zerro try again
                 Continue Do

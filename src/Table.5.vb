@@ -227,8 +227,8 @@ Partial Public Class Table
     Private Sub StrategyFourthCardToWin(ByVal Who As SetItUp.Players)
         'see if bot has a card in same suit as first card on current trick
         If CheckHasSuit(Who, SetItUp.Cards(SetItUp.FirstCard).TheSuit) = True Then
-            'so  does have a card is there an ace played. if so can never win so play lowest in suit
-            If SetItUp.Cards(SetItUp.FirstCard).Value = SetItUp.ValueForPlaying.Ace Or SetItUp.Cards(SetItUp.SecondCard).Value = SetItUp.ValueForPlaying.Ace Or SetItUp.Cards(SetItUp.ThirdCard).Value = SetItUp.ValueForPlaying.Ace Then
+            'so  does have a card is there an ace of the led suit played. if so can never win so play lowest in suit
+            If SetItUp.Cards(SetItUp.FirstCard).Value = SetItUp.ValueForPlaying.Ace Or (SetItUp.Cards(SetItUp.SecondCard).Value = SetItUp.ValueForPlaying.Ace And SetItUp.Cards(SetItUp.SecondCard).TheSuit = SetItUp.Cards(SetItUp.FirstCard).TheSuit) Or (SetItUp.Cards(SetItUp.ThirdCard).Value = SetItUp.ValueForPlaying.Ace And SetItUp.Cards(SetItUp.ThirdCard).TheSuit = SetItUp.Cards(SetItUp.FirstCard).TheSuit) Then
                 ' can never win so play lowest in suit
                 SetItUp.FourthCard = GetLowestCardSuit(Who, SetItUp.Cards(SetItUp.FirstCard).TheSuit)
                 If SetItUp.FourthCard > 0 Then

@@ -186,6 +186,17 @@ Public Class RulesTests
                 ThirdCard = User.Index(Suits.Spades, ValueForPlaying.Three)
                 Player.Calls("PlayCardWin", Players.West, CByte(4))
                 Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
+                ' An ace played off suit does not take the trick.
+                Holds(Players.West, User.Index(Suits.Diamonds, ValueForPlaying.Two), User.Index(Suits.Diamonds, ValueForPlaying.King))
+                SecondCard = User.Index(Suits.Diamonds, ValueForPlaying.Six)
+                ThirdCard = User.Index(Suits.Spades, ValueForPlaying.Ace)
+                Player.Calls("PlayCardWin", Players.West, CByte(4))
+                Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
+                Holds(Players.West, User.Index(Suits.Diamonds, ValueForPlaying.Two), User.Index(Suits.Diamonds, ValueForPlaying.King))
+                SecondCard = User.Index(Suits.Clubs, ValueForPlaying.Ace)
+                ThirdCard = User.Index(Suits.Diamonds, ValueForPlaying.Four)
+                Player.Calls("PlayCardWin", Players.West, CByte(4))
+                Assert.Equal(User.Index(Suits.Diamonds, ValueForPlaying.King), FourthCard)
                 Player.Table.Dispose()
             End Sub)
     End Sub

@@ -44,6 +44,15 @@ Public Class TableTests
                 Player.NewGame()
                 Assert.Contains("middle of a game", Player.Seen.Last())
                 Assert.Equal(Hands(0), User.Hand(Players.South))
+                ' From a full deck, each of the 52 cards is drawn as often as another.
+                For i As Integer = 1 To 52
+                    Cards(i).Position = Players.TheDeck
+                Next
+                Dim Drawn(52) As Integer
+                For Draw As Integer = 1 To 10400
+                    Drawn(Player.Calls("GetSingleCard")) += 1
+                Next
+                Assert.All(Drawn.Skip(1), Sub(Count) Assert.InRange(Count, 140, 260))
                 Player.Table.Dispose()
             End Sub)
     End Sub
