@@ -14,17 +14,17 @@ Partial Class Table
         Me.ExitToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TheHelpFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ChangeNamesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterYourNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterWestNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterNorthNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EnterSouthNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EnterEastNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ViewCardsPlayedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GameStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NumberWonLostToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChangeSpeedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FastToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MediumToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -77,7 +77,7 @@ Partial Class Table
         'MenuStrip1
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.Orange
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayToolStripMenuItem, Me.HelpToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.AboutToolStripMenuItem1, Me.ViewCardsPlayedToolStripMenuItem, Me.OptionsToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayToolStripMenuItem, Me.HelpToolStripMenuItem, Me.ChangeNamesToolStripMenuItem, Me.AboutToolStripMenuItem1, Me.GameStatisticsToolStripMenuItem, Me.OptionsToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(734, 24)
@@ -120,12 +120,12 @@ Partial Class Table
         Me.TheHelpFileToolStripMenuItem.Size = New System.Drawing.Size(162, 22)
         Me.TheHelpFileToolStripMenuItem.Text = "The Help File"
         '
-        'OptionsToolStripMenuItem
+        'ChangeNamesToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.EnterYourNameToolStripMenuItem, Me.EnterWestNameToolStripMenuItem, Me.EnterNorthNameToolStripMenuItem, Me.EnterSouthNameToolStripMenuItem})
-        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
-        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(100, 20)
-        Me.OptionsToolStripMenuItem.Text = "Change Names"
+        Me.ChangeNamesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.EnterYourNameToolStripMenuItem, Me.EnterWestNameToolStripMenuItem, Me.EnterNorthNameToolStripMenuItem, Me.EnterEastNameToolStripMenuItem})
+        Me.ChangeNamesToolStripMenuItem.Name = "ChangeNamesToolStripMenuItem"
+        Me.ChangeNamesToolStripMenuItem.Size = New System.Drawing.Size(100, 20)
+        Me.ChangeNamesToolStripMenuItem.Text = "Change Names"
         '
         'ToolStripMenuItem1
         '
@@ -150,11 +150,11 @@ Partial Class Table
         Me.EnterNorthNameToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
         Me.EnterNorthNameToolStripMenuItem.Text = "Enter North Name"
         '
-        'EnterSouthNameToolStripMenuItem
+        'EnterEastNameToolStripMenuItem
         '
-        Me.EnterSouthNameToolStripMenuItem.Name = "EnterSouthNameToolStripMenuItem"
-        Me.EnterSouthNameToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
-        Me.EnterSouthNameToolStripMenuItem.Text = "Enter East Name"
+        Me.EnterEastNameToolStripMenuItem.Name = "EnterEastNameToolStripMenuItem"
+        Me.EnterEastNameToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
+        Me.EnterEastNameToolStripMenuItem.Text = "Enter East Name"
         '
         'AboutToolStripMenuItem1
         '
@@ -162,14 +162,14 @@ Partial Class Table
         Me.AboutToolStripMenuItem1.Size = New System.Drawing.Size(52, 20)
         Me.AboutToolStripMenuItem1.Text = "About"
         '
-        'ViewCardsPlayedToolStripMenuItem
+        'GameStatisticsToolStripMenuItem
         '
-        Me.ViewCardsPlayedToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NumberWonLostToolStripMenuItem, Me.DeleteStatisticsToolStripMenuItem})
-        Me.ViewCardsPlayedToolStripMenuItem.Name = "ViewCardsPlayedToolStripMenuItem"
-        Me.ViewCardsPlayedToolStripMenuItem.ShortcutKeyDisplayString = "F4"
-        Me.ViewCardsPlayedToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F4
-        Me.ViewCardsPlayedToolStripMenuItem.Size = New System.Drawing.Size(99, 20)
-        Me.ViewCardsPlayedToolStripMenuItem.Text = "Game Statistics"
+        Me.GameStatisticsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NumberWonLostToolStripMenuItem, Me.DeleteStatisticsToolStripMenuItem})
+        Me.GameStatisticsToolStripMenuItem.Name = "GameStatisticsToolStripMenuItem"
+        Me.GameStatisticsToolStripMenuItem.ShortcutKeyDisplayString = "F4"
+        Me.GameStatisticsToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F4
+        Me.GameStatisticsToolStripMenuItem.Size = New System.Drawing.Size(99, 20)
+        Me.GameStatisticsToolStripMenuItem.Text = "Game Statistics"
         '
         'NumberWonLostToolStripMenuItem
         '
@@ -183,12 +183,12 @@ Partial Class Table
         Me.DeleteStatisticsToolStripMenuItem.Size = New System.Drawing.Size(210, 22)
         Me.DeleteStatisticsToolStripMenuItem.Text = "Delete Statistics"
         '
-        'OptionsToolStripMenuItem1
+        'OptionsToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ChangeSpeedToolStripMenuItem, Me.NoSoundToolStripMenuItem, Me.FullSoundToolStripMenuItem})
-        Me.OptionsToolStripMenuItem1.Name = "OptionsToolStripMenuItem1"
-        Me.OptionsToolStripMenuItem1.Size = New System.Drawing.Size(61, 20)
-        Me.OptionsToolStripMenuItem1.Text = "Options"
+        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ChangeSpeedToolStripMenuItem, Me.NoSoundToolStripMenuItem, Me.FullSoundToolStripMenuItem})
+        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
+        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(61, 20)
+        Me.OptionsToolStripMenuItem.Text = "Options"
         '
         'ChangeSpeedToolStripMenuItem
         '

@@ -76,14 +76,13 @@ Partial Public Class Table
         LbNName.Text = My.Settings.PartnerName
     End Sub
 
-    Private Sub EnterSouthNameToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
-        EnterSouthNameToolStripMenuItem.Click
+    Private Sub EnterEastNameToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        EnterEastNameToolStripMenuItem.Click
         Dim Name As String, Message As String = "Please enter East's name."
         Name = InputBox(Message)
         If Name = "" Then Exit Sub
         My.Settings.EastName = Name
         My.Settings.Save()
-        ' This menu item stores and shows East's name.
         LblEName.Text = My.Settings.EastName
     End Sub
 

@@ -178,7 +178,7 @@ Public Class TableTests
             Sub()
                 Dim Player As User = User.AtTheTable()
                 Dim Items = {Player.Table.EnterYourNameToolStripMenuItem, Player.Table.EnterWestNameToolStripMenuItem,
-                             Player.Table.EnterNorthNameToolStripMenuItem, Player.Table.EnterSouthNameToolStripMenuItem}
+                             Player.Table.EnterNorthNameToolStripMenuItem, Player.Table.EnterEastNameToolStripMenuItem}
                 Dim Labels = {Player.Table.LblSname, Player.Table.lblWname, Player.Table.LbNName, Player.Table.LblEName}
                 Dim Names = {"Sam", "Walt", "Nell", "Eve"}
                 For Seat As Integer = 0 To 3
