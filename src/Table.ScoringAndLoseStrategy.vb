@@ -191,17 +191,17 @@ Partial Public Class Table
     ''' </summary>
     Private Sub StrategyThirdCardLose(WhichBot As Players)
 
-        Dim IntSuit As Short
+        Dim IntCard As Short
         If CheckHasSuit(WhichBot, Cards(FirstCard).TheSuit) Then
             ' The scan runs from index 52 down and takes the first match. A card qualifies only
             ' when the second card's value is below the led card's value and this card is below
             ' the second card.
-            For IntSuit = 52 To 1 Step -1
-                If Cards(IntSuit).Position = WhichBot Then
-                    If Cards(IntSuit).TheSuit = Cards(FirstCard).TheSuit Then
+            For IntCard = 52 To 1 Step -1
+                If Cards(IntCard).Position = WhichBot Then
+                    If Cards(IntCard).TheSuit = Cards(FirstCard).TheSuit Then
                         If Cards(SecondCard).Value < Cards(FirstCard).Value Then
-                            If Cards(IntSuit).Value < Cards(SecondCard).Value Then
-                                ThirdCard = IntSuit
+                            If Cards(IntCard).Value < Cards(SecondCard).Value Then
+                                ThirdCard = IntCard
                                 PlayEm(WhichBot, 3)
                                 Exit Sub
                             End If
@@ -225,9 +225,9 @@ Partial Public Class Table
                 PlayEm(WhichBot, 3) : Exit Sub
             End If
         End If
-        For IntSuit = 52 To 1 Step -1
-            If Cards(IntSuit).Position = WhichBot Then
-                ThirdCard = IntSuit
+        For IntCard = 52 To 1 Step -1
+            If Cards(IntCard).Position = WhichBot Then
+                ThirdCard = IntCard
                 PlayEm(WhichBot, 3)
                 Exit Sub
             End If
@@ -240,17 +240,15 @@ Partial Public Class Table
     ''' Fourth to play while trying to lose. Every branch returns as soon as a card is played.
     ''' </summary>
     Private Sub StrategyFourthCardLose(WhichBot As Players)
-        Dim IntSuit As Short
-        Dim IntPlayer As Short
         Dim IntCard As Integer
         Dim IntPointer As Short
         If CheckHasSuit(WhichBot, Cards(FirstCard).TheSuit) Then
-            For IntSuit = 52 To 1 Step -1
+            For IntCard = 52 To 1 Step -1
                 ' When neither the second nor the third card followed suit, only the led card can
                 ' take the trick, so any card below it loses.
                 If Cards(SecondCard).TheSuit <> Cards(FirstCard).TheSuit And Cards(ThirdCard).TheSuit <> Cards(FirstCard).TheSuit Then
-                    If Cards(IntSuit).Position = WhichBot And Cards(IntSuit).TheSuit = Cards(FirstCard).TheSuit And Cards(IntSuit).Value < Cards(FirstCard).Value Then
-                        FourthCard = IntSuit
+                    If Cards(IntCard).Position = WhichBot And Cards(IntCard).TheSuit = Cards(FirstCard).TheSuit And Cards(IntCard).Value < Cards(FirstCard).Value Then
+                        FourthCard = IntCard
                         PlayEm(WhichBot, 4)
                         Exit Sub
                     End If
@@ -258,11 +256,11 @@ Partial Public Class Table
             Next
             ' When all three cards followed suit, any held card lower than at least one of them is
             ' played.
-            For IntPlayer = 52 To 1 Step -1
-                If Cards(IntPlayer).Position = WhichBot Then
-                    If Cards(IntPlayer).TheSuit = Cards(FirstCard).TheSuit And Cards(SecondCard).TheSuit = Cards(FirstCard).TheSuit And Cards(ThirdCard).TheSuit = Cards(FirstCard).TheSuit Then
-                        If Cards(IntPlayer).Value < Cards(FirstCard).Value Or Cards(IntPlayer).Value < Cards(SecondCard).Value Or Cards(IntPlayer).Value < Cards(ThirdCard).Value Then
-                            FourthCard = IntPlayer
+            For IntCard = 52 To 1 Step -1
+                If Cards(IntCard).Position = WhichBot Then
+                    If Cards(IntCard).TheSuit = Cards(FirstCard).TheSuit And Cards(SecondCard).TheSuit = Cards(FirstCard).TheSuit And Cards(ThirdCard).TheSuit = Cards(FirstCard).TheSuit Then
+                        If Cards(IntCard).Value < Cards(FirstCard).Value Or Cards(IntCard).Value < Cards(SecondCard).Value Or Cards(IntCard).Value < Cards(ThirdCard).Value Then
+                            FourthCard = IntCard
                             PlayEm(WhichBot, 4)
                             Exit Sub
                         End If

@@ -5,9 +5,9 @@ Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
     Private Sub SortDeck()
-        Dim NorthLocX As Short = 220
+        Dim DeckY As Short = 220
 
-        Dim NeastLocY As Short = 260
+        Dim DeckX As Short = 260
         'hey give it a nice neat layout
         For I As Integer = 1 To 52
             If Cards(I).Position = Players.TheDeck Then
@@ -22,14 +22,12 @@ Partial Public Class Table
                 TheCards(I).Width = 54
                 TheCards(I).Height = 73
                 TheCards(I).Update()
-                ' The first Point value is the X coordinate, so NeastLocY sets X and NorthLocX
-                ' sets Y.
-                TheCards(I).Location = New Point(NeastLocY, NorthLocX)
+                TheCards(I).Location = New Point(DeckX, DeckY)
                 TheCards(I).BringToFront()
                 ' The Short variables round each sum back to whole pixels, so cards step 1 pixel
                 ' per card: 260, 261, 262 rather than 0.75.
-                NeastLocY += 0.75
-                NorthLocX += 0.75
+                DeckX += 0.75
+                DeckY += 0.75
                 TheCards(I).Visible = True
             End If
         Next
@@ -334,25 +332,25 @@ Partial Public Class Table
 
     Private Function GetSingleCard() As Short 'get a random number part 1 of 2
 
-        Dim TempHold As Object
-        Dim Temp As Integer
+        Dim CardAcquired As Object
+        Dim CardIndex As Integer
 
-        TempHold = False
+        CardAcquired = False
         ' Loops until it picks a card whose Position is still TheDeck, so callers must only ask
         ' while at least one card remains in the deck; with none left this never returns.
-        Do Until TempHold = True 'Until card acquired
+        Do Until CardAcquired = True 'Until card acquired
             ' The result of this call is discarded; the index comes from Rnd below.
             RandomNumber(52, 1)
             'checck for zero problem: 0 to 52 alike, and zero tries again
-            Temp = Int(Rnd() * 53)
+            CardIndex = Int(Rnd() * 53)
 
-            If Temp = 0 Then 'if zerro try again
+            If CardIndex = 0 Then 'if zerro try again
                 Continue Do
             End If
             'check if a good card
-            If Cards(Temp).Position = Players.TheDeck Then
-                GetSingleCard = Temp
-                TempHold = True
+            If Cards(CardIndex).Position = Players.TheDeck Then
+                GetSingleCard = CardIndex
+                CardAcquired = True
             End If
         Loop
 
@@ -428,24 +426,24 @@ Partial Public Class Table
         Next
     End Sub
     Private Sub MoveCardSouth()
-        Dim Row As Short
+        Dim CardIndex As Short
         ' A short delay is used for the deal animation and the saved speed is restored at the end.
         DelayMS = 20
-        Row = GetSingleCard()
+        CardIndex = GetSingleCard()
         ' Position is set before the animation so the same card cannot be drawn again.
-        Cards(Row).Position = Players.South
-        TheCards(Row).Image = My.Resources.CardBack
+        Cards(CardIndex).Position = Players.South
+        TheCards(CardIndex).Image = My.Resources.CardBack
         ' Every dealt card starts from the table center and moves through two points toward its
         ' seat before the hand is re-laid.
-        TheCards(Row).Location = New Point(269, 254) 'to Avoid error right
-        TheCards(Row).BringToFront()
-        TheCards(Row).Visible = True
+        TheCards(CardIndex).Location = New Point(269, 254) 'to Avoid error right
+        TheCards(CardIndex).BringToFront()
+        TheCards(CardIndex).Visible = True
         PauseIt()
-        TheCards(Row).Location = New Point(233, 397)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(233, 397)
+        TheCards(CardIndex).BringToFront()
         PauseIt()
-        TheCards(Row).Location = New Point(174, 460)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(174, 460)
+        TheCards(CardIndex).BringToFront()
 
         CardSndSlow()
         SortHandS()
@@ -454,20 +452,20 @@ Partial Public Class Table
     End Sub
 
     Private Sub MoveCardEast()
-        Dim Row As Short
+        Dim CardIndex As Short
         DelayMS = 20
-        Row = GetSingleCard()
-        Cards(Row).Position = Players.East
-        TheCards(Row).Image = My.Resources.CardBackEast
-        TheCards(Row).Location = New Point(269, 254) 'to Avoid error right
-        TheCards(Row).BringToFront()
-        TheCards(Row).Visible = True
+        CardIndex = GetSingleCard()
+        Cards(CardIndex).Position = Players.East
+        TheCards(CardIndex).Image = My.Resources.CardBackEast
+        TheCards(CardIndex).Location = New Point(269, 254) 'to Avoid error right
+        TheCards(CardIndex).BringToFront()
+        TheCards(CardIndex).Visible = True
         PauseIt()
-        TheCards(Row).Location = New Point(346, 217)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(346, 217)
+        TheCards(CardIndex).BringToFront()
         PauseIt()
-        TheCards(Row).Location = New Point(399, 185)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(399, 185)
+        TheCards(CardIndex).BringToFront()
 
         CardSndSlow()
         SortHandE()
@@ -476,20 +474,20 @@ Partial Public Class Table
     End Sub
 
     Private Sub MoveCardNorth()
-        Dim Row As Short
+        Dim CardIndex As Short
         DelayMS = 20
-        Row = GetSingleCard()
-        Cards(Row).Position = Players.North
-        TheCards(Row).Image = My.Resources.CardBackN
-        TheCards(Row).Location = New Point(269, 254) 'to Avoid error right
-        TheCards(Row).BringToFront()
-        TheCards(Row).Visible = True
+        CardIndex = GetSingleCard()
+        Cards(CardIndex).Position = Players.North
+        TheCards(CardIndex).Image = My.Resources.CardBackN
+        TheCards(CardIndex).Location = New Point(269, 254) 'to Avoid error right
+        TheCards(CardIndex).BringToFront()
+        TheCards(CardIndex).Visible = True
         PauseIt()
-        TheCards(Row).Location = New Point(233, 143)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(233, 143)
+        TheCards(CardIndex).BringToFront()
         PauseIt()
-        TheCards(Row).Location = New Point(191, 62)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(191, 62)
+        TheCards(CardIndex).BringToFront()
 
         CardSndSlow()
         SortHandN()
@@ -499,20 +497,20 @@ Partial Public Class Table
 
 
     Private Sub MoveCardWest()
-        Dim Row As Short
+        Dim CardIndex As Short
         DelayMS = 20
-        Row = GetSingleCard()
-        Cards(Row).Position = Players.West
-        TheCards(Row).Image = My.Resources.CardBackWest
-        TheCards(Row).Location = New Point(269, 254) 'to Avoid error right
-        TheCards(Row).BringToFront()
-        TheCards(Row).Visible = True
+        CardIndex = GetSingleCard()
+        Cards(CardIndex).Position = Players.West
+        TheCards(CardIndex).Image = My.Resources.CardBackWest
+        TheCards(CardIndex).Location = New Point(269, 254) 'to Avoid error right
+        TheCards(CardIndex).BringToFront()
+        TheCards(CardIndex).Visible = True
         PauseIt()
-        TheCards(Row).Location = New Point(191, 219)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(191, 219)
+        TheCards(CardIndex).BringToFront()
         PauseIt()
-        TheCards(Row).Location = New Point(75, 169)
-        TheCards(Row).BringToFront()
+        TheCards(CardIndex).Location = New Point(75, 169)
+        TheCards(CardIndex).BringToFront()
 
 
         CardSndSlow()
@@ -591,22 +589,21 @@ Partial Public Class Table
     ''' Sums Value over the seat's hand; any seat other than West, North or East gives 0.
     ''' </summary>
     Private Function GetPointsBotsBid(Who As Players) As Integer
-        Dim WhichSuit As Integer
+        Dim CardNumber As Integer
         Dim Counter As Short = 0
-        WhichSuit = 0
+        CardNumber = 0
         Select Case Who
             Case Players.West
-                ' WhichSuit is used here as a card index 1..52.
-                For WhichSuit = 1 To 52
-                    If Cards(WhichSuit).Position = Players.West Then Counter += Cards(WhichSuit).Value
+                For CardNumber = 1 To 52
+                    If Cards(CardNumber).Position = Players.West Then Counter += Cards(CardNumber).Value
                 Next
             Case Players.North
-                For WhichSuit = 1 To 52
-                    If Cards(WhichSuit).Position = Players.North Then Counter += Cards(WhichSuit).Value
+                For CardNumber = 1 To 52
+                    If Cards(CardNumber).Position = Players.North Then Counter += Cards(CardNumber).Value
                 Next
             Case Players.East
-                For WhichSuit = 1 To 52
-                    If Cards(WhichSuit).Position = Players.East Then Counter += Cards(WhichSuit).Value
+                For CardNumber = 1 To 52
+                    If Cards(CardNumber).Position = Players.East Then Counter += Cards(CardNumber).Value
                 Next
         End Select
         Return Counter
@@ -620,25 +617,24 @@ Partial Public Class Table
     ''' announces low (red) or high (black).
     ''' </summary>
     Private Function GetLowestCardColorSuits(WhichBot As Players, Red As Boolean) As Integer
-        Dim RedCount As Short = 0
-        Dim BlackCount As Short = 0
-        Dim GetLowestCard As Short = 0
+        Dim FirstSuitIndex As Short = 0
+        Dim FirstSuitCard As Short = 0
+        Dim SecondSuitIndex As Short = 0
 
         If Red = True Then
-            For RedCount = 1 To 52
-                If Cards(RedCount).Position = WhichBot Then
-                    If Cards(RedCount).TheSuit = Suits.Diamonds Then
-                        ' In this branch BlackCount holds the first diamond's index.
-                        BlackCount = RedCount
+            For FirstSuitIndex = 1 To 52
+                If Cards(FirstSuitIndex).Position = WhichBot Then
+                    If Cards(FirstSuitIndex).TheSuit = Suits.Diamonds Then
+                        FirstSuitCard = FirstSuitIndex
                         Exit For
                     End If
                 End If
 
             Next
-            For GetLowestCard = 1 To 52
-                If Cards(GetLowestCard).Position = WhichBot Then
-                    If Cards(GetLowestCard).TheSuit = Suits.Hearts Then
-                        GetLowestCardColorSuits = GetLowestCard
+            For SecondSuitIndex = 1 To 52
+                If Cards(SecondSuitIndex).Position = WhichBot Then
+                    If Cards(SecondSuitIndex).TheSuit = Suits.Hearts Then
+                        GetLowestCardColorSuits = SecondSuitIndex
                         Exit For
                     End If
                 End If
@@ -647,42 +643,42 @@ Partial Public Class Table
             ' Only the first held diamond and first held heart in index order are compared, and
             ' the diamond wins a tie on Value. With neither suit held both indexes stay 0 and 0 is
             ' returned.
-            If BlackCount = 0 And GetLowestCardColorSuits > 0 Then
+            If FirstSuitCard = 0 And GetLowestCardColorSuits > 0 Then
                 Return GetLowestCardColorSuits
-            ElseIf BlackCount > 0 And GetLowestCardColorSuits = 0 Then
-                Return BlackCount
-            ElseIf Cards(BlackCount).Value <= Cards(GetLowestCardColorSuits).Value Then
-                Return BlackCount
+            ElseIf FirstSuitCard > 0 And GetLowestCardColorSuits = 0 Then
+                Return FirstSuitCard
+            ElseIf Cards(FirstSuitCard).Value <= Cards(GetLowestCardColorSuits).Value Then
+                Return FirstSuitCard
             Else
                 Return GetLowestCardColorSuits
             End If
         Else
 
-            For RedCount = 1 To 52
-                If Cards(RedCount).Position = WhichBot Then
-                    If Cards(RedCount).TheSuit = Suits.Clubs Then
-                        BlackCount = RedCount
+            For FirstSuitIndex = 1 To 52
+                If Cards(FirstSuitIndex).Position = WhichBot Then
+                    If Cards(FirstSuitIndex).TheSuit = Suits.Clubs Then
+                        FirstSuitCard = FirstSuitIndex
                         Exit For
                     End If
                 End If
 
             Next
-            For GetLowestCard = 1 To 52
-                If Cards(GetLowestCard).Position = WhichBot Then
-                    If Cards(GetLowestCard).TheSuit = Suits.Spades Then
-                        GetLowestCardColorSuits = GetLowestCard
+            For SecondSuitIndex = 1 To 52
+                If Cards(SecondSuitIndex).Position = WhichBot Then
+                    If Cards(SecondSuitIndex).TheSuit = Suits.Spades Then
+                        GetLowestCardColorSuits = SecondSuitIndex
                         Exit For
                     End If
                 End If
             Next
             ' Same rule for black: first club against first spade, club wins a tie, 0 when neither
             ' is held.
-            If BlackCount = 0 And GetLowestCardColorSuits > 0 Then
+            If FirstSuitCard = 0 And GetLowestCardColorSuits > 0 Then
                 Return GetLowestCardColorSuits
-            ElseIf BlackCount > 0 And GetLowestCardColorSuits = 0 Then
-                Return BlackCount
-            ElseIf Cards(BlackCount).Value <= Cards(GetLowestCardColorSuits).Value Then
-                Return BlackCount
+            ElseIf FirstSuitCard > 0 And GetLowestCardColorSuits = 0 Then
+                Return FirstSuitCard
+            ElseIf Cards(FirstSuitCard).Value <= Cards(GetLowestCardColorSuits).Value Then
+                Return FirstSuitCard
             Else
                 Return GetLowestCardColorSuits
             End If
@@ -692,12 +688,12 @@ Partial Public Class Table
     ''' West's chosen card is turned face up and shifted 25 pixels right, toward the table.
     ''' </summary>
     Public Sub PlayingLowAnnounceWest()
-        Dim GetLowesID As Short = 0
+        Dim CardIndex As Short = 0
         'show a red card to announce playing low
-        GetLowesID = GetLowestCardColorSuits(Players.West, True)
-        TheCards(GetLowesID).Image = Cards(GetLowesID).CardImage
-        TheCards(GetLowesID).Left += 25
-        TheCards(GetLowesID).BringToFront()
+        CardIndex = GetLowestCardColorSuits(Players.West, True)
+        TheCards(CardIndex).Image = Cards(CardIndex).CardImage
+        TheCards(CardIndex).Left += 25
+        TheCards(CardIndex).BringToFront()
         CardSndSlow()
         PlayingHigh = False
         LblLowHigh.Text = "Playing Low."
@@ -707,12 +703,12 @@ Partial Public Class Table
     ''' East sits on the right, so its card is shifted left instead.
     ''' </summary>
     Public Sub PlayingLowAnnounceEast()
-        Dim GetLowesID As Short = 0
+        Dim CardIndex As Short = 0
         'show a red card to announce playing low
-        GetLowesID = GetLowestCardColorSuits(Players.East, True)
-        TheCards(GetLowesID).Image = Cards(GetLowesID).CardImage
-        TheCards(GetLowesID).Left -= 25
-        TheCards(GetLowesID).BringToFront()
+        CardIndex = GetLowestCardColorSuits(Players.East, True)
+        TheCards(CardIndex).Image = Cards(CardIndex).CardImage
+        TheCards(CardIndex).Left -= 25
+        TheCards(CardIndex).BringToFront()
         CardSndSlow()
         PlayingHigh = False
         LblLowHigh.Text = "Playing Low."
@@ -724,12 +720,12 @@ Partial Public Class Table
     ''' table.
     ''' </summary>
     Public Sub PlayingHighAnnounceNorth()
-        Dim GetLowesID As Short = 0
+        Dim CardIndex As Short = 0
 
-        GetLowesID = GetLowestCardColorSuits(Players.North, False)
-        TheCards(GetLowesID).Image = Cards(GetLowesID).CardImage
-        TheCards(GetLowesID).Top += 25
-        TheCards(GetLowesID).BringToFront()
+        CardIndex = GetLowestCardColorSuits(Players.North, False)
+        TheCards(CardIndex).Image = Cards(CardIndex).CardImage
+        TheCards(CardIndex).Top += 25
+        TheCards(CardIndex).BringToFront()
         CardSndSlow()
 
         MessageBox.Show(My.Settings.PartnerName & " has bid to play high and " & My.Settings.WestName & " will now lead a card for first trick as player to right of Bid Winner.", "Playing High", MessageBoxButtons.OK, MessageBoxIcon.Information)
