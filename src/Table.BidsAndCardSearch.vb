@@ -389,19 +389,16 @@ Partial Public Class Table
     ''' 52, so 0 never names a card.
     ''' </summary>
     Private Function CheckForAce(ByVal WhichBot As Players, ByVal WhichSuit As Suits) As Integer
-        Dim ReturnIndex As Integer = 0
-
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Ace Then
                     If Cards(index).TheSuit = WhichSuit Then
-                        ReturnIndex = index
-                        Exit For
+                        Return index
                     End If
                 End If
             End If
         Next
-        Return ReturnIndex
+        Return 0
     End Function
 
     ''' <summary>
@@ -722,101 +719,87 @@ Partial Public Class Table
     ''' return 0 when the hand is empty.
     ''' </summary>
     Private Function GetHighestCardHand(ByVal WhichBot As Players) As Integer
-        Dim ReturnIndex As Integer = 0
-
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Ace Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.King Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Queen Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Jack Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Ten Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Nine Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Eight Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Seven Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Six Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Five Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Four Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Three Then
-                    ReturnIndex = index
-                    Return ReturnIndex
+                    Return index
                 End If
             End If
         Next
@@ -825,12 +808,11 @@ Partial Public Class Table
         For index = 1 To 52
             If Cards(index).Position = WhichBot Then
                 If Cards(index).Value = ValueForPlaying.Two Then
-                    ReturnIndex = index
-                    Exit For
+                    Return index
                 End If
             End If
         Next
-        Return ReturnIndex
+        Return 0
     End Function
 
     ''' <summary>

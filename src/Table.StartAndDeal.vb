@@ -332,13 +332,11 @@ Partial Public Class Table
 
     Private Function GetSingleCard() As Short 'get a random number part 1 of 2
 
-        Dim CardAcquired As Object
         Dim CardIndex As Integer
 
-        CardAcquired = False
         ' Loops until it picks a card whose Position is still TheDeck, so callers must only ask
         ' while at least one card remains in the deck; with none left this never returns.
-        Do Until CardAcquired = True 'Until card acquired
+        Do 'Until card acquired
             ' The result of this call is discarded; the index comes from Rnd below.
             RandomNumber(52, 1)
             'checck for zero problem: 0 to 52 alike, and zero tries again
@@ -349,8 +347,7 @@ Partial Public Class Table
             End If
             'check if a good card
             If Cards(CardIndex).Position = Players.TheDeck Then
-                GetSingleCard = CardIndex
-                CardAcquired = True
+                Return CardIndex
             End If
         Loop
 
@@ -591,7 +588,6 @@ Partial Public Class Table
     Private Function GetPointsBotsBid(Who As Players) As Integer
         Dim CardNumber As Integer
         Dim Counter As Short = 0
-        CardNumber = 0
         Select Case Who
             Case Players.West
                 For CardNumber = 1 To 52

@@ -70,7 +70,7 @@ Partial Public Class Table
     ''' Looks for this bot's ace in the suit first. Otherwise it returns the highest index the bot
     ''' holds in that suit, or 0 when the bot holds none of it.
     ''' </summary>
-    Private Function GetHighestCardSuit(ByVal WhichBot As SetItUp.Players, ByVal WhichSuit As SetItUp.Suits)
+    Private Function GetHighestCardSuit(ByVal WhichBot As SetItUp.Players, ByVal WhichSuit As SetItUp.Suits) As Integer
         For i As Integer = 1 To 52
             If SetItUp.Cards(i).Position = WhichBot Then
                 If SetItUp.Cards(i).TheSuit = WhichSuit Then
@@ -318,9 +318,9 @@ Partial Public Class Table
     ''' </summary>
     Private Sub PlayCardWin(ByVal Who As SetItUp.Players, ByVal WhatOrder As Byte)
         If SetItUp.PlayerLeading = Who Then StrategyFirstCardToWin(Who)
-        If CInt(Who) = SetItUp.PlayingSecond Then StrategySecondCardToWin(Who)
-        If CInt(Who) = SetItUp.PlayingThird Then StrategyThirdCardToWin(Who)
-        If CInt(Who) = SetItUp.PlayingFourth Then StrategyFourthCardToWin(Who)
+        If Who = SetItUp.PlayingSecond Then StrategySecondCardToWin(Who)
+        If Who = SetItUp.PlayingThird Then StrategyThirdCardToWin(Who)
+        If Who = SetItUp.PlayingFourth Then StrategyFourthCardToWin(Who)
     End Sub
 #End Region
 
