@@ -17,12 +17,12 @@ Partial Public Class Table
         'into variable holders.
 
         If SetItUp.PlayerLeading = SetItUp.Players.South Then
-            ' The leader's seat comes first, then the next seats round the table, wrapping from 3
-            ' back to 0.
-            SetItUp.PlayingFirst = 0
-            SetItUp.PlayingSecond = 1
-            SetItUp.PlayingThird = 2
-            SetItUp.PlayingFourth = 3
+            ' The leader's seat comes first, then the next seats round the table, wrapping from East
+            ' back to South.
+            SetItUp.PlayingFirst = SetItUp.Players.South
+            SetItUp.PlayingSecond = SetItUp.Players.West
+            SetItUp.PlayingThird = SetItUp.Players.North
+            SetItUp.PlayingFourth = SetItUp.Players.East
             SetItUp.PlayersTurn = True 'It's human players turn
             SetPlayerCursorToHand(True)
 
@@ -67,10 +67,10 @@ Partial Public Class Table
         If SetItUp.PlayerLeading = SetItUp.Players.West Then
 
             ' West leads, so the human plays fourth, after all three computer players.
-            SetItUp.PlayingFirst = 1
-            SetItUp.PlayingSecond = 2
-            SetItUp.PlayingThird = 3
-            SetItUp.PlayingFourth = 0
+            SetItUp.PlayingFirst = SetItUp.Players.West
+            SetItUp.PlayingSecond = SetItUp.Players.North
+            SetItUp.PlayingThird = SetItUp.Players.East
+            SetItUp.PlayingFourth = SetItUp.Players.South
 
 
             If SetItUp.PlayingHigh = True Then
@@ -112,10 +112,10 @@ Partial Public Class Table
         If SetItUp.PlayerLeading = SetItUp.Players.North Then
 
             ' North leads, so North and East play before the human and West plays after.
-            SetItUp.PlayingFirst = 2
-            SetItUp.PlayingSecond = 3
-            SetItUp.PlayingThird = 0
-            SetItUp.PlayingFourth = 1
+            SetItUp.PlayingFirst = SetItUp.Players.North
+            SetItUp.PlayingSecond = SetItUp.Players.East
+            SetItUp.PlayingThird = SetItUp.Players.South
+            SetItUp.PlayingFourth = SetItUp.Players.West
 
             If SetItUp.PlayingHigh = True Then
                 PlayCardWin(SetItUp.Players.North, 1)
@@ -160,10 +160,10 @@ Partial Public Class Table
         If SetItUp.PlayerLeading = SetItUp.Players.East Then
 
             ' East leads, so the human plays second, then West and North.
-            SetItUp.PlayingFirst = 3
-            SetItUp.PlayingSecond = 0
-            SetItUp.PlayingThird = 1
-            SetItUp.PlayingFourth = 2
+            SetItUp.PlayingFirst = SetItUp.Players.East
+            SetItUp.PlayingSecond = SetItUp.Players.South
+            SetItUp.PlayingThird = SetItUp.Players.West
+            SetItUp.PlayingFourth = SetItUp.Players.North
 
             If SetItUp.PlayingHigh = True Then
                 PlayCardWin(SetItUp.Players.East, 1)

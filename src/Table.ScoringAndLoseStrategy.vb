@@ -120,7 +120,7 @@ Partial Public Class Table
             Else
                 IntSuit += 1
             End If
-        Loop Until IntSuit > 3
+        Loop Until IntSuit > Suits.Spades
         IntSuit = 0
         Do
             FirstCard = CheckForThree(Who, IntSuit)
@@ -130,7 +130,7 @@ Partial Public Class Table
             Else
                 IntSuit += 1
             End If
-        Loop Until IntSuit > 3
+        Loop Until IntSuit > Suits.Spades
         IntSuit = 0
         Do
             FirstCard = CheckForFour(Who, IntSuit)
@@ -140,7 +140,7 @@ Partial Public Class Table
             Else
                 IntSuit += 1
             End If
-        Loop Until IntSuit > 3
+        Loop Until IntSuit > Suits.Spades
 
         ' If the three checks find nothing, this falls back to the lowest card in the hand.
         FirstCard = GetLowestCardHand(Who)

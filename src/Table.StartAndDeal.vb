@@ -238,7 +238,7 @@ Partial Public Class Table
         TeamTricks(2) = 0
         LblTheirTricks.Text = "Their Tricks: " & TeamTricks(2)
         LblYourTricks.Text = "Your Tricks: " & TeamTricks(1)
-        For TCount As Short = 0 To 3
+        For TCount As Short = Players.South To Players.East
             PlayerTricks(TCount) = 0
         Next
         NumTricksPlayed = 0

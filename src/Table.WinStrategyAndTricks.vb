@@ -511,28 +511,28 @@ Partial Public Class Table
         'update team tricks and player tricks and print to screen
         If TheWinner = SetItUp.Players.North Then
             ' TeamTricks(1) counts North/South ("Your") and TeamTricks(2) counts East/West
-            ' ("Their"). PlayerTricks is indexed South 0, West 1, North 2, East 3.
+            ' ("Their").
             SetItUp.TeamTricks(1) += 1
-            SetItUp.PlayerTricks(2) += 1
+            SetItUp.PlayerTricks(SetItUp.Players.North) += 1
             UpdateStatus(My.Settings.PartnerName & " won trick.", 1)
             UpdateStatus("=================", 1)
             LblYourTricks.Text = "Your Tricks: " & SetItUp.TeamTricks(1)
         ElseIf TheWinner = SetItUp.Players.East Then
             SetItUp.TeamTricks(2) += 1
-            SetItUp.PlayerTricks(3) += 1
+            SetItUp.PlayerTricks(SetItUp.Players.East) += 1
             UpdateStatus(My.Settings.EastName & " won trick.", 1)
             UpdateStatus("=================", 1)
             LblTheirTricks.Text = "Their Tricks: " & SetItUp.TeamTricks(2)
 
         ElseIf TheWinner = SetItUp.Players.South Then
             SetItUp.TeamTricks(1) += 1
-            SetItUp.PlayerTricks(0) += 1
+            SetItUp.PlayerTricks(SetItUp.Players.South) += 1
             UpdateStatus(My.Settings.PlayerName & " won trick.", 1)
             UpdateStatus("=================", 1)
             LblYourTricks.Text = "Your Tricks: " & SetItUp.TeamTricks(1)
         ElseIf TheWinner = SetItUp.Players.West Then
             SetItUp.TeamTricks(2) += 1
-            SetItUp.PlayerTricks(1) += 1
+            SetItUp.PlayerTricks(SetItUp.Players.West) += 1
             UpdateStatus(My.Settings.WestName & " won trick.", 1)
             UpdateStatus("=================", 1)
             LblTheirTricks.Text = "Their Tricks: " & SetItUp.TeamTricks(2)
